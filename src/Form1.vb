@@ -7,7 +7,7 @@ Public Class Form1
     Dim bytes() As Byte
     Dim running As Integer
     Dim re_install_all_language_packs As Integer
-    Dim download_location As String = "https://www.device-updates.example/download/"
+    Dim download_location As String = ConfigurationManager.AppSettings("download_location")
     Dim version_vi As String = ""
 
 
@@ -117,7 +117,7 @@ Public Class Form1
     Private Sub unzip_data(outputFolder As String, inputZip As String)
 
         '---- https://stackoverflow.com/questions/14759879/how-to-extract-zip-folders-using-shell32-in-visual-basic
-        Dim vShellApp As Shell32.Shell = Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000")))
+        Dim vShellApp As Shell32.Shell = CreateObject("Shell.Application")
 
         Dim vTargetFolder As Shell32.Folder = vShellApp.NameSpace(outputFolder) '---- Папка в которую разархивируется файл
         Button1.Text = "Extract"
@@ -135,7 +135,7 @@ Public Class Form1
         Dim ans As Boolean
 
         Try
-            ans = My.Computer.Network.Ping("www.google.com")
+            ans = My.Computer.Network.Ping(ConfigurationManager.AppSettings("ping_host"))
             Return ans
         Catch
             MsgBox("No internet connection")
@@ -260,7 +260,7 @@ Public Class Form1
 
                 End If
             End If
-            Dim shell = Activator.CreateInstance(Type.GetTypeFromProgID("Shell.Application"))
+            Dim shell = CreateObject("Shell.Application")
 
             '---------------------------------------------------------------------------------------------
             '----- Delete everything
