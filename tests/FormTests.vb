@@ -77,7 +77,7 @@ Public Class FormTests
         Assert.Equal(Color.Red, form.Controls("Button1").BackColor)
     End Sub
 
-    Friend Shared Function Stubs(<Runtime.CompilerServices.CallerFilePath> Optional source As String = "") As String
+    Private Shared Function Stubs(<Runtime.CompilerServices.CallerFilePath> Optional source As String = "") As String
         Return Path.Combine(Path.GetDirectoryName(source), "..", "stubs")
     End Function
 End Class
