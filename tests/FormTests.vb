@@ -1,6 +1,27 @@
 ' Jobs 1 to 4 in the test process, through Form1 as the program joins it (needs the stand-in server and an X display).
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+'---- All tests share the X display, one at a time. Xvfb here, under load, now and then drops a new connection that takes
+'---- the number of one just closed, and a WinForms start closes libgdiplus's connection right before it opens its own.
+'---- So the test process opens the display once, before any test, with a pause between the two.
+<CollectionDefinition("X display")>
+Public Class XDisplay
+    Implements ICollectionFixture(Of XDisplay), IDisposable
+
+    Private ReadOnly form As Form
+
+    Public Sub New()
+        Using New Bitmap(1, 1)
+        End Using
+        Threading.Thread.Sleep(1000)
+        form = New Form()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+    End Sub
+End Class
+
+<Collection("X display")>
 Public Class FormTests
     Implements IDisposable
 

@@ -1,14 +1,20 @@
 ' Job 5 as a user runs it: the built program in its own process (its End ends the process) on the X display,
 ' with a stand-in Cockpit drive and the stand-in server; xdotool presses the button and confirms the closing message.
+<Collection("X display")>
 Public Class UpdateRunTests
 
+    '---- xdotool tries again where Xvfb dropped its connection (see XDisplay)
     Private Shared Function Xdotool(arguments As String) As String
-        Dim info As New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using xdotoolProcess = Process.Start(info)
-            Dim output = xdotoolProcess.StandardOutput.ReadToEnd()
-            xdotoolProcess.WaitForExit()
-            Return output.Trim()
-        End Using
+        For attempt = 1 To 20
+            Dim info As New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            Using xdotoolProcess = Process.Start(info)
+                Dim output = xdotoolProcess.StandardOutput.ReadToEnd()
+                xdotoolProcess.WaitForExit()
+                If xdotoolProcess.ExitCode = 0 Then Return output.Trim()
+            End Using
+            Threading.Thread.Sleep(500)
+        Next
+        Return ""
     End Function
 
     <Theory>
@@ -24,12 +30,19 @@ Public Class UpdateRunTests
         Dim info As New ProcessStartInfo("mono", """" + New Uri(GetType(Form1).Assembly.CodeBase).LocalPath + """") With {.UseShellExecute = False}
         info.EnvironmentVariables("COCKPIT_DRIVES") = drives
         info.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using program = Process.Start(info)
-            Dim window = ""
-            While window = "" AndAlso Not program.HasExited
-                Threading.Thread.Sleep(500)
-                window = Xdotool("search --name ""Cockpit V2 Updater V""")
-            End While
+        Dim temp = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "tmp12skljdfgkjf94n")
+        If Directory.Exists(temp) Then Directory.Delete(temp, True)
+        Dim program As Process = Nothing
+        For attempt = 1 To 3
+            program = Process.Start(info)
+            For wait = 1 To 60
+                If File.Exists(Path.Combine(temp, "version.txt")) OrElse program.WaitForExit(500) Then Exit For
+            Next
+            '---- ended before it fetched version.txt: Xvfb dropped its display connection (see XDisplay), start it again
+            If Not program.HasExited Then Exit For
+        Next
+        Using program
+            Dim window = Xdotool("search --name ""Cockpit V2 Updater V""")
             Threading.Thread.Sleep(3000)
             '---- the button's centre, scaled from the designer's client size (706x328) to the window's
             Dim geometry = Xdotool("getwindowgeometry --shell " + window).Split({ControlChars.Lf}, StringSplitOptions.None).Select(Function(line) line.Split("="c)).ToDictionary(Function(pair) pair(0), Function(pair) CInt(pair(1)))
@@ -50,7 +63,7 @@ Public Class UpdateRunTests
         For Each pack In {"DE", "FR", "SND"}
             Assert.Equal(packsReplaced, File.Exists(Path.Combine(cockpit, "AUDIO", pack, pack + ".WAV")))
         Next
-        Assert.False(Directory.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "tmp12skljdfgkjf94n")))
+        Assert.False(Directory.Exists(temp))
         Directory.Delete(drives, True)
     End Sub
 End Class
