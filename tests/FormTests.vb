@@ -28,15 +28,14 @@ Public Class FormTests
     Private ReadOnly drives As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     Private form As Form1
 
-    Private Function StartForm(ParamArray labels() As String) As Form1
+    Private Sub StartForm(ParamArray labels() As String)
         For Each label In labels
             Directory.CreateDirectory(Path.Combine(drives, label))
         Next
         Environment.SetEnvironmentVariable("COCKPIT_DRIVES", drives)
         form = New Form1()
         form.Show()
-        Return form
-    End Function
+    End Sub
 
     Private Sub CheckDrive()
         GetType(Form1).GetMethod("check_drive", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, Nothing)
