@@ -1,11 +1,9 @@
 ' Stand-in for the Windows Shell's Shell32 (COM "Shell.Application"), compiled off Windows only:
 ' just what unzip_data calls, with the zip extraction done for real by System.IO.Compression.
-Imports System.IO.Compression
-Imports System.Runtime.InteropServices
 
 Namespace Shell32
 
-    <ProgId("Shell.Application")>
+    <Runtime.InteropServices.ProgId("Shell.Application")>
     Public Class Shell
         '---- a folder for a directory or a .zip file; Nothing where the path does not exist
         Public Function [NameSpace](vDir As Object) As Folder
