@@ -127,6 +127,8 @@ Public Class Form1
             For Each vItem As Shell32.FolderItem In vSource.Items()             '---- Перебираем файлы в архиве
                 vTargetFolder.CopyHere(vItem, 784)
             Next
+        Else
+            Throw New FileNotFoundException("Archive not found", inputZip)
         End If
 
     End Sub
@@ -155,6 +157,7 @@ Public Class Form1
             running = 1
             If cb_OFFLINE.Checked = False Then
                 '---- Download files
+                Dim installed As System.Version = Nothing
                 If version_vi = "2.10" Then
                     If (My.Computer.FileSystem.DirectoryExists(l_drive.Text + "AUDIO\FR")) Then
                         '---- EU
@@ -179,7 +182,7 @@ Public Class Form1
                         End Try
 
                     End If
-                ElseIf (version_vi >= "2.11") Or (version_vi = Mid(Version.Text, 2)) Then
+                ElseIf (System.Version.TryParse(version_vi, installed) AndAlso installed >= New System.Version(2, 11)) Or (version_vi = Mid(Version.Text, 2)) Then
                     '---- EU
                     Button1.Text = "Download new firmware"
                     Application.DoEvents()

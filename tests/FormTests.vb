@@ -97,6 +97,13 @@ Public Class FormTests
         Assert.Equal(Color.Red, form.Controls("Button1").BackColor)
     End Sub
 
+    <Fact>
+    Public Sub Unzip_WithoutTheArchive_Fails()
+        StartForm("ZALDELIN")
+        Dim unzip = GetType(Form1).GetMethod("unzip_data", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Assert.Throws(Of TargetInvocationException)(Sub() unzip.Invoke(form, {Path.Combine(drives, "ZALDELIN"), Path.Combine(drives, "FW.zip")}))
+    End Sub
+
     Private Shared Function Stubs(<Runtime.CompilerServices.CallerFilePath> Optional source As String = "") As String
         Return Path.Combine(Path.GetDirectoryName(source), "..", "stubs")
     End Function

@@ -20,6 +20,7 @@ Public Class UpdateRunTests
     <Theory>
     <InlineData(Nothing, "image.bin", True)>
     <InlineData("2.11", "FW_NEW.UPD", False)>
+    <InlineData("2.9", "image.bin", False)>
     Public Sub Update_WritesFirmwareAndPacksOntoTheDrive(versionVi As String, firmware As String, packsReplaced As Boolean)
         Dim drives = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Dim cockpit = Path.Combine(drives, "ZALDELIN")
