@@ -331,16 +331,16 @@ Public Class Form1
 
             '---- unzip
             '---------------------------------------------------------------------------------------------
-            Dim paramFrom As String
-            Dim paramTo As String
+            Dim outputFolder As String
+            Dim inputZip As String
             Button1.Text = "Copy Audio"
             Application.DoEvents()
 
             If (cb_DE.Checked = True) Then
-                paramFrom = l_drive.Text + "AUDIO"
-                paramTo = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\DE.zip")
+                outputFolder = l_drive.Text + "AUDIO"
+                inputZip = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\DE.zip")
                 Try
-                    unzip_data(paramFrom, paramTo)
+                    unzip_data(outputFolder, inputZip)
                 Catch ex As Exception
                     MsgBox("Can't unzip DE.zip" + vbNewLine + ex.Message)
                     End
@@ -349,10 +349,10 @@ Public Class Form1
             End If
 
             If (cb_FR.Checked = True) Then
-                paramFrom = l_drive.Text + "AUDIO"
-                paramTo = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\FR.zip")
+                outputFolder = l_drive.Text + "AUDIO"
+                inputZip = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\FR.zip")
                 Try
-                    unzip_data(paramFrom, paramTo)
+                    unzip_data(outputFolder, inputZip)
                 Catch ex As Exception
                     MsgBox("Can't unzip FR.zip" + vbNewLine + ex.Message)
                     End
@@ -361,10 +361,10 @@ Public Class Form1
             End If
 
             If (cb_EN.Checked = True) Then
-                paramFrom = l_drive.Text + "AUDIO"
-                paramTo = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\EN.zip")
+                outputFolder = l_drive.Text + "AUDIO"
+                inputZip = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\EN.zip")
                 Try
-                    unzip_data(paramFrom, paramTo)
+                    unzip_data(outputFolder, inputZip)
                 Catch ex As Exception
                     MsgBox("Can't unzip EN.zip" + vbNewLine + ex.Message)
                     End
@@ -372,11 +372,11 @@ Public Class Form1
                 '---------------------------------------------------------------------------------------------
             End If
 
-            paramFrom = l_drive.Text + "AUDIO"
+            outputFolder = l_drive.Text + "AUDIO"
             If (cb_SND.Checked = True) Then
-                paramTo = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\SND.zip")
+                inputZip = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\SND.zip")
                 Try
-                    unzip_data(paramFrom, paramTo)
+                    unzip_data(outputFolder, inputZip)
                 Catch ex As Exception
                     MsgBox("Can't unzip SND.zip" + vbNewLine + ex.Message)
                     End
@@ -388,10 +388,10 @@ Public Class Form1
             '-----  unzip FW
             Button1.Text = "Copy FW"
             Application.DoEvents()
-            paramFrom = l_drive.Text
-            paramTo = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\FW.zip")
+            outputFolder = l_drive.Text
+            inputZip = (My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\tmp12skljdfgkjf94n\FW.zip")
             Try
-                unzip_data(paramFrom, paramTo)
+                unzip_data(outputFolder, inputZip)
             Catch ex As Exception
                 MsgBox("Can't unzip FW.zip" + vbNewLine + ex.Message)
                 End
