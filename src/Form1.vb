@@ -134,11 +134,8 @@ Public Class Form1
     End Sub
 
     Public Function HaveInternetConnection() As Boolean
-        Dim ans As Boolean
-
         Try
-            ans = My.Computer.Network.Ping(ConfigurationManager.AppSettings("ping_host"))
-            Return ans
+            Return My.Computer.Network.Ping(ConfigurationManager.AppSettings("ping_host"))
         Catch
             MsgBox("No internet connection")
             Return False
@@ -435,7 +432,6 @@ Public Class Form1
     End Sub
 
     Private Sub l_drive_SelectedIndexChanged(sender As Object, e As EventArgs) Handles l_drive.SelectedIndexChanged
-        Dim volumeLabel As String
         Dim myDrives() As DriveInfo
 
         myDrives = DriveInfo.GetDrives()
@@ -444,8 +440,7 @@ Public Class Form1
         For Each Drive In myDrives
             If Drive.IsReady = True Then
                 If (Drive.DriveType = DriveType.Removable) AndAlso (Drive.Name = l_drive.Text) Then
-                    volumeLabel = Drive.VolumeLabel
-                    lbl_DRIVE_NAME.Text = volumeLabel
+                    lbl_DRIVE_NAME.Text = Drive.VolumeLabel
                     If HaveInternetConnection() = False Then
                         Button1.Text = "NO INTERNET"
                     Else
