@@ -1,4 +1,4 @@
-' Jobs 1 to 4 in the test process, through Form1 as the program joins it (needs the stand-in server and an X display).
+' Start, finding the Cockpit, choosing a drive and the button, in the test process, through Form1 as the program joins it (needs the stand-in server and an X display).
 
 '---- All tests share the X display, one at a time. Xvfb here, under load, now and then drops a new connection that takes
 '---- the number of one just closed, and a WinForms start closes libgdiplus's connection right before it opens its own.

@@ -1,4 +1,4 @@
-' Job 5 as a user runs it: the built program in its own process (its End ends the process) on the X display,
+' The update as a user runs it: the built program in its own process (its End ends the process) on the X display,
 ' with a stand-in Cockpit drive and the stand-in server; xdotool presses the button and confirms the closing message.
 <Collection("X display")>
 Public Class UpdateRunTests
